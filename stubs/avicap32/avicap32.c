@@ -9,9 +9,9 @@
 #include <stdlib.h>
 #include <string.h>
 #include <mono/metadata/appdomain.h>
-#include <mono/metadata/class.h>
 #include <mono/metadata/debug-helpers.h>
 #include <mono/metadata/image.h>
+#include <mono/metadata/loader.h>
 #include <mono/metadata/object.h>
 
 #define WM_CAP_EDIT_COPY 1054
@@ -40,13 +40,12 @@ int capCreateCaptureWindowA(char *lpszWindowName, int dwStyle, int x, int y, int
 	return VENTANA;
 }
 
-/* Creates an object of the class with the constructor that desc names, in image. */
-static MonoObject *nuevo(MonoImage *image, const char *espacio, const char *clase, const char *desc, void **args)
+/* Creates an object with the constructor that desc names, in image. */
+static MonoObject *nuevo(MonoImage *image, const char *desc, void **args)
 {
-	MonoClass *klass = mono_class_from_name(image, espacio, clase);
 	MonoMethodDesc *md = mono_method_desc_new(desc, 1);
 	MonoMethod *ctor = mono_method_desc_search_in_image(md, image);
-	MonoObject *obj = mono_object_new(mono_domain_get(), klass);
+	MonoObject *obj = mono_object_new(mono_domain_get(), mono_method_get_class(ctor));
 	MonoObject *exc = NULL;
 	mono_method_desc_free(md);
 	mono_runtime_invoke(ctor, obj, args, &exc);
@@ -67,11 +66,11 @@ static void copia_cuadro(void)
 	if (!imagen || !drawing || !forms)
 		return;
 	args[0] = mono_string_new(mono_domain_get(), imagen);
-	bitmap = nuevo(drawing, "System.Drawing", "Bitmap", "System.Drawing.Bitmap:.ctor(string)", args);
+	bitmap = nuevo(drawing, "System.Drawing.Bitmap:.ctor(string)", args);
 	if (!bitmap)
 		return;
 	args[0] = bitmap;
-	datos = nuevo(forms, "System.Windows.Forms", "DataObject", "System.Windows.Forms.DataObject:.ctor(object)", args);
+	datos = nuevo(forms, "System.Windows.Forms.DataObject:.ctor(object)", args);
 	if (!datos)
 		return;
 	md = mono_method_desc_new("System.Windows.Forms.Clipboard:SetDataObject(object,bool)", 1);
