@@ -4,8 +4,9 @@
  * "avicap32.dll" and "user32" beside the program or on LD_LIBRARY_PATH.
  * The camera (driver 0) sees the picture file named by the variable PRENDARIO_CAMARA.
  * WM_CAP_EDIT_COPY reads it at that moment and puts it on Mono's managed clipboard as a Bitmap,
- * through Mono's embedding API; with no readable picture no frame arrives. The other messages and
- * the window calls succeed and do nothing: there is no live preview. */
+ * through Mono's embedding API; with no readable picture the frame is black, 640x480, as a
+ * connected camera that sees nothing gives. The other messages and the window calls succeed and do
+ * nothing: there is no live preview. */
 #include <stdlib.h>
 #include <string.h>
 #include <mono/metadata/appdomain.h>
@@ -16,6 +17,7 @@
 
 #define WM_CAP_EDIT_COPY 1054
 #define VENTANA 1
+#define FORMAT_24BPP_RGB 0x21808
 
 /* Mono hands back the whole buffer as the string, so the text is padded with blanks, which
  * frmFoto's Trim removes, rather than ended with a NUL. */
@@ -52,7 +54,7 @@ static MonoObject *nuevo(MonoImage *image, const char *desc, void **args)
 	return exc ? NULL : obj;
 }
 
-/* Clipboard.SetDataObject(New DataObject(New Bitmap(picture)), True) */
+/* Clipboard.SetDataObject(New DataObject(New Bitmap(picture)), True), or a black frame */
 static void copia_cuadro(void)
 {
 	const char *imagen = getenv("PRENDARIO_CAMARA");
@@ -61,12 +63,22 @@ static void copia_cuadro(void)
 	MonoObject *bitmap, *datos, *exc = NULL;
 	MonoMethodDesc *md;
 	MonoBoolean copiar = 1;
-	void *args[2];
+	int ancho = 640, alto = 480, formato = FORMAT_24BPP_RGB;
+	void *args[3];
 
-	if (!imagen || !drawing || !forms)
+	if (!drawing || !forms)
 		return;
-	args[0] = mono_string_new(mono_domain_get(), imagen);
-	bitmap = nuevo(drawing, "System.Drawing.Bitmap:.ctor(string)", args);
+	bitmap = NULL;
+	if (imagen) {
+		args[0] = mono_string_new(mono_domain_get(), imagen);
+		bitmap = nuevo(drawing, "System.Drawing.Bitmap:.ctor(string)", args);
+	}
+	if (!bitmap) {
+		args[0] = &ancho;
+		args[1] = &alto;
+		args[2] = &formato;
+		bitmap = nuevo(drawing, "System.Drawing.Bitmap:.ctor(int,int,System.Drawing.Imaging.PixelFormat)", args);
+	}
 	if (!bitmap)
 		return;
 	args[0] = bitmap;
