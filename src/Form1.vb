@@ -91,9 +91,9 @@ Public Class Form1
             WPalNombre = RTrim(Microsoft.VisualBasic.Left(NOMBRE, WNumEspacios1))
             WTotalNombres = LTrim(Microsoft.VisualBasic.Right(NOMBRE, WNumEspacios - WNumEspacios1))
 
-            ' InStr is a substring test, so any word found anywhere in the list text is skipped.
+            ' Commas around both sides make InStr match a whole list entry only.
             ' The remainder check keeps a lone JOSE, and MARIA JOSE LUISA reduces to LUISA.
-            If InStr(Nombres_repetidos, WPalNombre) <> 0 And Len(WTotalNombres) <> 0 Then
+            If InStr("," & Nombres_repetidos & ",", "," & WPalNombre & ",") <> 0 And Len(WTotalNombres) <> 0 Then
                 NOMBRE = WTotalNombres
             Else
                 opC = 1
@@ -112,7 +112,7 @@ Public Class Form1
 
             WAPaterno = RTrim(Microsoft.VisualBasic.Left(Ap_Paterno, WNumEspaMMat))
             WTotalNombres = LTrim(Microsoft.VisualBasic.Right(Ap_Paterno, (WNumEspaMPat - WNumEspaMMat)))
-            If InStr(Particulas, WAPaterno) <> 0 And Len(WTotalNombres) <> 0 Then
+            If InStr("," & Particulas & ",", "," & WAPaterno & ",") <> 0 And Len(WTotalNombres) <> 0 Then
                 Ap_Paterno = WTotalNombres
             Else
                 opC = 1
@@ -128,7 +128,7 @@ Public Class Form1
 
             WAMaterno = RTrim(Microsoft.VisualBasic.Left(Ap_Materno, WNumEspaMMat))
             WTotalNombres = LTrim(Microsoft.VisualBasic.Right(Ap_Materno, (WNumEspaMPat - WNumEspaMMat)))
-            If InStr(Particulas, WAMaterno) <> 0 And Len(WTotalNombres) <> 0 Then
+            If InStr("," & Particulas & ",", "," & WAMaterno & ",") <> 0 And Len(WTotalNombres) <> 0 Then
                 Ap_Materno = WTotalNombres
             Else
                 opC = 1
@@ -185,6 +185,7 @@ Public Class Form1
             End If
         Next
         WSMV2 = Ap_Paterno(WPivote)
+        If WPivote = 0 Then WSMV2 = "X"
         '-------------------------------------------------------------------------------
         ' P R I M E R A   C O N S O N A N T E   I N T E R N A   D E L   A P E L L I D O   M A T E R N O
         '-------------------------------------------------------------------------------
@@ -199,6 +200,7 @@ Public Class Form1
             End If
         Next
         WSMV3 = Ap_Materno(WPivoteMat)
+        If WPivoteMat = 0 Then WSMV3 = "X"
 
         '-----------------------------------------------------------------------------
         '      S E G U N D A   C O N S O N A N T E   D E L   N O M B R E
@@ -215,6 +217,7 @@ Public Class Form1
             End If
         Next
         WSMV4 = NOMBRE(WPivoteNom)
+        If WPivoteNom = 0 Then WSMV4 = "X"
         ' The prefix is tested before the date is appended; on a filter hit the second letter
         ' becomes X, so PEDO becomes PXDO.
         Dim temp As String = WSMV + WSMV1 + WTerceraVocal + WCuartaVocal
@@ -275,11 +278,11 @@ Public Class Form1
         txt_name.Focus()
     End Sub
     Private Sub actualiza_curp()
-        ' Any exception, such as an empty name field, leaves txt_id showing its previous value.
+        ' Any exception, such as an empty name field, empties txt_id, so no earlier ID is saved.
         Try
             txt_id.Text = GeneraCurp()
         Catch ex As Exception
-
+            txt_id.Text = ""
         End Try
     End Sub
 
@@ -375,7 +378,7 @@ Public Class Form1
                 cmd.Parameters.AddWithValue("@usuario", lista(9))
                 cmd.Parameters.AddWithValue("@sucursal", lista(10))
                 cmd.Parameters.AddWithValue("@imagen", lista(11))
-                ' On any failure the message appears, and execution still reaches Me.Close.
+                ' On any failure the message appears and the form stays open with the entered data.
                 Try
                     conn.Open()
                     cmd.ExecuteNonQuery()
@@ -383,6 +386,7 @@ Public Class Form1
                 Catch ex As Exception
 
                     MessageBox.Show("El cliente ya existe o hubo un error en el proceso", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
 
                 End Try
             End Using
@@ -400,6 +404,7 @@ Public Class Form1
         Dim frm As New frmFoto
         frm.p = PictureBox1
         frm.ShowDialog()
+        If PictureBox1.Image Is Nothing Then Exit Sub
         ' The timestamp is drawn into the displayed image itself, so the saved file and the
         ' on-screen picture both carry it.
         Dim g As Graphics = Graphics.FromImage(PictureBox1.Image)
@@ -428,6 +433,7 @@ Public Class Form1
         Dim frm As New frmFoto
         frm.p = PictureBox2
         frm.ShowDialog()
+        If PictureBox2.Image Is Nothing Then Exit Sub
 
         Dim g As Graphics = Graphics.FromImage(PictureBox2.Image)
         g.DrawString(Now.ToString("yyyy-MMMM-dd HH:mm:ss"), _
@@ -454,6 +460,7 @@ Public Class Form1
         Dim frm As New frmFoto
         frm.p = PictureBox3
         frm.ShowDialog()
+        If PictureBox3.Image Is Nothing Then Exit Sub
 
         Dim g As Graphics = Graphics.FromImage(PictureBox3.Image)
         g.DrawString(Now.ToString("yyyy-MMMM-dd HH:mm:ss"), _

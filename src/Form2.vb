@@ -24,8 +24,8 @@ Public Class Form2
         End While
     End Sub
     Private Sub wb_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles wb.DocumentCompleted
-        ' Any completed page without this text counts as found.
-        If wb.DocumentText.Contains("no se encuentra") Then
+        ' Only a page that shows the code without this text counts as found; an error page does not.
+        If wb.DocumentText.Contains("no se encuentra") Or Not wb.DocumentText.Contains(curp) Then
             Me.DialogResult = Windows.Forms.DialogResult.No
         Else
             Me.DialogResult = Windows.Forms.DialogResult.Yes

@@ -127,7 +127,8 @@ Public Class frmFoto
 
 
         ' The frame travels through the clipboard, so any earlier clipboard content is replaced.
-        SendMessage(hHwnd, WM_CAP_EDIT_COPY, 0, 0)
+        ' A zero reply, as with no camera connected, means nothing was copied, so nothing changes.
+        If SendMessage(hHwnd, WM_CAP_EDIT_COPY, 0, 0) = 0 Then Exit Sub
 
         iData = System.Windows.Forms.Clipboard.GetDataObject
 

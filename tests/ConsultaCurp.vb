@@ -51,4 +51,20 @@ Public Class Form2Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub UnaConsultaSinRespuestaNoDaLaCurpPorEncontrada()
+        Dim cerrado As New TcpListener(IPAddress.Loopback, 0)
+        cerrado.Start()
+        Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
+        WebRequest.DefaultWebProxy = New WebProxy(CType(cerrado.LocalEndpoint, IPEndPoint).ToString())
+        cerrado.Stop()
+        Try
+            Using f As New prendario_clientes.Form2 With {.curp = "PELJ900515HDFRPN07"}
+                Assert.Equal(DialogResult.No, f.ShowDialog())
+            End Using
+        Finally
+            WebRequest.DefaultWebProxy = proxy
+        End Try
+    End Sub
+
 End Class

@@ -24,6 +24,7 @@ Public Class Form1Tests
     <InlineData("OSCAR", "PEREZ", "DIAZ", 0, 8, "1990-05-15", "PXDO900515HDFRZS07")>
     <InlineData("LUIS", "HERNANDEZ", "RIOS", 0, 18, "2003-07-09", "HERL030709HNLRSSA0")>
     <InlineData("JUAN", "NUÑEZ", "LOPEZ", 0, 8, "1990-05-15", "NULJ900515HDFXPN02")>
+    <InlineData("NOE", "PEREZ", "LOPEZ", 0, 8, "1990-05-15", "PELN900515HDFRPX04")>
     Public Sub ElIdSeArmaMientrasSeEscribe(ByVal nombre As String, ByVal paterno As String, ByVal materno As String,
                                            ByVal sexo As Integer, ByVal estado As Integer, ByVal fecha As String, ByVal id As String)
         Using f As New Form1
@@ -32,11 +33,11 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub UnNombreVacioDejaElIdAnterior()
+    Public Sub UnNombreVacioBorraElIdAnterior()
         Using f As New Form1
             Llena(f, "JUAN", "PEREZ", "LOPEZ", 0, 8, "1990-05-15")
             f.txt_name.Text = ""
-            Assert.Equal("PELJ900515HDFRPN07", f.txt_id.Text)
+            Assert.Equal("", f.txt_id.Text)
         End Using
     End Sub
 

@@ -72,8 +72,10 @@ Public Class GuardaClienteTests
                      Consulta("select nombre, domicilio, cp, oficial, usuario, sucursal, imagen from clientes where curp = @curp", "PELJ900515HDFRPN07"))
 
         Using respuesta As New Respuesta(DialogResult.OK)
-            Guarda("JUAN", "PEREZ", "LOPEZ", "1990-05-15")
-            Assert.Equal("El cliente ya existe o hubo un error en el proceso", respuesta.Texto)
+            Using f As Form1 = Guarda("JUAN", "PEREZ", "LOPEZ", "1990-05-15")
+                Assert.Equal("El cliente ya existe o hubo un error en el proceso", respuesta.Texto)
+                Assert.False(f.IsDisposed)
+            End Using
         End Using
         Assert.Equal(New Object() {1L}, Consulta("select count(*) from clientes where curp = @curp", "PELJ900515HDFRPN07"))
     End Sub
