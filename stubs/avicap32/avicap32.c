@@ -72,6 +72,10 @@ static void copia_cuadro(void)
 	if (imagen) {
 		args[0] = mono_string_new(mono_domain_get(), imagen);
 		bitmap = nuevo(drawing, "System.Drawing.Bitmap:.ctor(string)", args);
+		/* a camera's frame is full colour, whatever the picture file holds, such as a palette */
+		args[0] = bitmap;
+		if (bitmap)
+			bitmap = nuevo(drawing, "System.Drawing.Bitmap:.ctor(System.Drawing.Image)", args);
 	}
 	if (!bitmap) {
 		args[0] = &ancho;
