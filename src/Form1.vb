@@ -232,8 +232,8 @@ Public Class Form1
         Else
             CURPGenerada = CURPGenerada + "A"
         End If
-        ' The check digit is computed over the first 17 characters before the Ñ replacement below,
-        ' so it reflects Ñ's table value.
+        ' The check digit is computed over the first 17 characters before the Ñ replacement below;
+        ' Ñ (24) and X (34) are 10 apart in its table, so the digit is the same either way.
         CURPGenerada = CURPGenerada & Me.curp(CURPGenerada)
         CURPGenerada = Replace(CURPGenerada, "Ñ", "X")
         Return CURPGenerada
