@@ -14,11 +14,16 @@ Public Class ConsultaCurp
 
     Private ReadOnly servidor As Process
 
-    Public Sub New()
+    ''' <summary>A port on this machine that nothing listens on.</summary>
+    Friend Shared Function PuertoLibre() As Integer
         Dim libre As New TcpListener(IPAddress.Loopback, 0)
         libre.Start()
-        Dim puerto As Integer = CType(libre.LocalEndpoint, IPEndPoint).Port
+        PuertoLibre = CType(libre.LocalEndpoint, IPEndPoint).Port
         libre.Stop()
+    End Function
+
+    Public Sub New()
+        Dim puerto As Integer = PuertoLibre()
         Dim inicio As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "consultacurp.exe") & """ " & puerto)
         inicio.UseShellExecute = False
         inicio.RedirectStandardOutput = True
@@ -53,11 +58,8 @@ Public Class Form2Tests
 
     <Fact>
     Public Sub UnaConsultaSinRespuestaNoDaLaCurpPorEncontrada()
-        Dim cerrado As New TcpListener(IPAddress.Loopback, 0)
-        cerrado.Start()
         Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
-        WebRequest.DefaultWebProxy = New WebProxy(CType(cerrado.LocalEndpoint, IPEndPoint).ToString())
-        cerrado.Stop()
+        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", ConsultaCurp.PuertoLibre())
         Try
             Using f As New prendario_clientes.Form2 With {.curp = "PELJ900515HDFRPN07"}
                 Assert.Equal(DialogResult.No, f.ShowDialog())

@@ -15,10 +15,10 @@ Public Class FotoTests
                 reloj.Stop()
                 If sinFoto Then
                     foto.Close()
-                    Exit For
+                Else
+                    foto.KryptonButton1.PerformClick()
+                    foto.KryptonButton2.PerformClick()
                 End If
-                foto.KryptonButton1.PerformClick()
-                foto.KryptonButton2.PerformClick()
                 Exit For
             End If
         Next
