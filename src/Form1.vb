@@ -16,10 +16,9 @@ Public Class Form1
     ''' </summary>
     Public Function GeneraCurp() As String
         Dim NOMBRE As String
-        Dim Nombres As String
         Dim Ap_Paterno As String
         Dim Ap_Materno As String
-        Dim naci, sex As String
+        Dim naci As String
 
         NOMBRE = txt_name.Text
         Ap_Paterno = txt_ap.Text
@@ -50,32 +49,27 @@ Public Class Form1
         Filtros = "BUEI,BUEY,CACA,CACO,CAGA,CAGO,CAKA,CAKO,COGE,COJA,COJE,COJI,COJO,CULO,MAME,MAMO,MEAR,MEAS,MEON,MION,MOCO,MULA,FETO,GUEY,JOTO,KACA,KACO,KAGA,KAGO,KOGE,KOJO,KAKA,KULO,PEDA,PEDO,PENE,PUTA,PUTO,QULO,RATA,RUIN"
         Nombres_repetidos = "JOSE,MARIA,MA.,MA,DE,LA,LAS,MC,VON,DEL,LOS,Y,MAC,VAN"
 
-        Dim WSMV As String
-        Dim WSMV1 As String
+        Dim WInicialPaterno As String
+        Dim WVocalPaterno As String
         Dim Particulas As String = "DE,LA,LAS,MC,VON,DEL,LOS,Y,MAC,VAN"
         Dim WNumCuentaVocal, WPivote, WPrimeraVocal As Integer
-        Dim WSegVocal, WPivoteMat, WPivoteNom As Integer
-        Dim WTerceraVocal, WCuartaVocal As String
+        Dim WPivoteMat, WPivoteNom As Integer
+        Dim WInicialMaterno, WInicialNombre As String
 
-        Dim WPalAPaterno As String
-        Dim WPalAMaterno As String
         Dim WPalNombre As String
-        Dim WNumEspacios, WNumEspacios1 As Integer
-        Dim WNumEspaMNom As Integer
-        Dim WNumEspaMPat As Integer
-        Dim WNumEspaMMat As Integer
+        Dim WLargoNombre, WEspacioNombre As Integer
+        Dim WLargoApellido As Integer
+        Dim WEspacioApellido As Integer
 
-        Dim WTotalNombres As String
+        Dim WResto As String
         Dim WAPaterno As String
         Dim WAMaterno As String
-        WNumEspacios = 0
-        WNumEspacios1 = 0
-        WNumEspaMNom = 0
-        WNumEspaMPat = 0
-        WNumEspaMMat = 0
+        WLargoNombre = 0
+        WEspacioNombre = 0
+        WLargoApellido = 0
+        WEspacioApellido = 0
         WPalNombre = ""
-        WPalAPaterno = ""
-        WTotalNombres = ""
+        WResto = ""
         WAPaterno = ""
         WAMaterno = ""
 
@@ -83,18 +77,18 @@ Public Class Form1
         While opC <> 1
             ' With no space, the whole string is the word and the remainder is empty, which ends
             ' the loop.
-            WNumEspacios = Len(NOMBRE)
-            WNumEspacios1 = InStr(NOMBRE, " ")
-            If WNumEspacios1 = 0 Then
-                WNumEspacios1 = WNumEspacios
+            WLargoNombre = Len(NOMBRE)
+            WEspacioNombre = InStr(NOMBRE, " ")
+            If WEspacioNombre = 0 Then
+                WEspacioNombre = WLargoNombre
             End If
-            WPalNombre = RTrim(Microsoft.VisualBasic.Left(NOMBRE, WNumEspacios1))
-            WTotalNombres = LTrim(Microsoft.VisualBasic.Right(NOMBRE, WNumEspacios - WNumEspacios1))
+            WPalNombre = RTrim(Microsoft.VisualBasic.Left(NOMBRE, WEspacioNombre))
+            WResto = LTrim(Microsoft.VisualBasic.Right(NOMBRE, WLargoNombre - WEspacioNombre))
 
             ' Commas around both sides make InStr match a whole list entry only.
             ' The remainder check keeps a lone JOSE, and MARIA JOSE LUISA reduces to LUISA.
-            If InStr("," & Nombres_repetidos & ",", "," & WPalNombre & ",") <> 0 And Len(WTotalNombres) <> 0 Then
-                NOMBRE = WTotalNombres
+            If InStr("," & Nombres_repetidos & ",", "," & WPalNombre & ",") <> 0 And Len(WResto) <> 0 Then
+                NOMBRE = WResto
             Else
                 opC = 1
             End If
@@ -104,32 +98,32 @@ Public Class Form1
 
         ' Same stripping for surname particles, so DE LA ROSA reduces to ROSA.
         While opC <> 1
-            WNumEspaMPat = Len(Ap_Paterno)
-            WNumEspaMMat = InStr(Ap_Paterno, " ")
-            If WNumEspaMMat = 0 Then
-                WNumEspaMMat = WNumEspaMPat
+            WLargoApellido = Len(Ap_Paterno)
+            WEspacioApellido = InStr(Ap_Paterno, " ")
+            If WEspacioApellido = 0 Then
+                WEspacioApellido = WLargoApellido
             End If
 
-            WAPaterno = RTrim(Microsoft.VisualBasic.Left(Ap_Paterno, WNumEspaMMat))
-            WTotalNombres = LTrim(Microsoft.VisualBasic.Right(Ap_Paterno, (WNumEspaMPat - WNumEspaMMat)))
-            If InStr("," & Particulas & ",", "," & WAPaterno & ",") <> 0 And Len(WTotalNombres) <> 0 Then
-                Ap_Paterno = WTotalNombres
+            WAPaterno = RTrim(Microsoft.VisualBasic.Left(Ap_Paterno, WEspacioApellido))
+            WResto = LTrim(Microsoft.VisualBasic.Right(Ap_Paterno, (WLargoApellido - WEspacioApellido)))
+            If InStr("," & Particulas & ",", "," & WAPaterno & ",") <> 0 And Len(WResto) <> 0 Then
+                Ap_Paterno = WResto
             Else
                 opC = 1
             End If
         End While
         opC = 0
         While opC <> 1
-            WNumEspaMPat = Len(Ap_Materno)
-            WNumEspaMMat = InStr(Ap_Materno, " ")
-            If WNumEspaMMat = 0 Then
-                WNumEspaMMat = WNumEspaMPat
+            WLargoApellido = Len(Ap_Materno)
+            WEspacioApellido = InStr(Ap_Materno, " ")
+            If WEspacioApellido = 0 Then
+                WEspacioApellido = WLargoApellido
             End If
 
-            WAMaterno = RTrim(Microsoft.VisualBasic.Left(Ap_Materno, WNumEspaMMat))
-            WTotalNombres = LTrim(Microsoft.VisualBasic.Right(Ap_Materno, (WNumEspaMPat - WNumEspaMMat)))
-            If InStr("," & Particulas & ",", "," & WAMaterno & ",") <> 0 And Len(WTotalNombres) <> 0 Then
-                Ap_Materno = WTotalNombres
+            WAMaterno = RTrim(Microsoft.VisualBasic.Left(Ap_Materno, WEspacioApellido))
+            WResto = LTrim(Microsoft.VisualBasic.Right(Ap_Materno, (WLargoApellido - WEspacioApellido)))
+            If InStr("," & Particulas & ",", "," & WAMaterno & ",") <> 0 And Len(WResto) <> 0 Then
+                Ap_Materno = WResto
             Else
                 opC = 1
 
@@ -139,93 +133,86 @@ Public Class Form1
         '-----------------------------------------------------------------------------------
         '      P R I M E R A   L E T R A   D E L   A P E L L I D O   P A T E R N O
         '-----------------------------------------------------------------------------------
-        Dim wdigito As Char = Nothing
-        Dim WNumInt As Char = Nothing
+        Dim WLetra As Char = Nothing
 
         ' Indexing position 0 throws on an empty field; actualiza_curp swallows it.
-        WSMV = Ap_Paterno(0)  'PRIMERA LETRA DEL APELLIDO PATERNO
+        WInicialPaterno = Ap_Paterno(0)  'PRIMERA LETRA DEL APELLIDO PATERNO
 
         '-----------------------------------------------------------------------------------
         '      P R I M E R A   V O C A L   D E L   A P E L L I D O   P A T E R N O
         '-----------------------------------------------------------------------------------
 
-        WSMV1 = ""
-        WTerceraVocal = ""
-        WCuartaVocal = ""
+        WVocalPaterno = ""
+        WInicialMaterno = ""
+        WInicialNombre = ""
         ' Starts at 1 because the first letter was already taken.
         For WNumCuentaVocal = 1 To Ap_Paterno.Length - 1
-            wdigito = Ap_Paterno(WNumCuentaVocal)
-            WNumInt = wdigito.ToString
-            If WNumInt = "A" Or WNumInt = "E" Or WNumInt = "I" Or _
-                WNumInt = "O" Or WNumInt = "U" Then
+            WLetra = Ap_Paterno(WNumCuentaVocal)
+            If WLetra = "A" Or WLetra = "E" Or WLetra = "I" Or _
+                WLetra = "O" Or WLetra = "U" Then
                 WPrimeraVocal = WNumCuentaVocal
                 Exit For
             End If
 
         Next
 
-        WSMV1 = Ap_Paterno(WPrimeraVocal)
-        WTerceraVocal = Ap_Materno(0)
-        WCuartaVocal = NOMBRE(0)
-        Dim WSMV2 As String = ""
-        Dim WSMV3 As String = ""
-        Dim WSMV4 As String = ""
+        WVocalPaterno = Ap_Paterno(WPrimeraVocal)
+        WInicialMaterno = Ap_Materno(0)
+        WInicialNombre = NOMBRE(0)
+        Dim WConsonantePaterno As String = ""
+        Dim WConsonanteMaterno As String = ""
+        Dim WConsonanteNombre As String = ""
 
         '-------------------------------------------------------------------------------
         ' P R I M E R A   C O N S O N A N T E   I N T E R N A   D E L   A P E L L I D O   P A T E R N O
         '-------------------------------------------------------------------------------
         For WNumCuentaVocal = 1 To Ap_Paterno.Length - 1
-            wdigito = Ap_Paterno(WNumCuentaVocal)
-            WNumInt = wdigito.ToString
-            If WNumInt = "A" Or WNumInt = "E" Or WNumInt = "I" Or _
-                WNumInt = "O" Or WNumInt = "U" Then
+            WLetra = Ap_Paterno(WNumCuentaVocal)
+            If WLetra = "A" Or WLetra = "E" Or WLetra = "I" Or _
+                WLetra = "O" Or WLetra = "U" Then
             Else
                 WPivote = WNumCuentaVocal
                 Exit For
             End If
         Next
-        WSMV2 = Ap_Paterno(WPivote)
-        If WPivote = 0 Then WSMV2 = "X"
+        WConsonantePaterno = Ap_Paterno(WPivote)
+        If WPivote = 0 Then WConsonantePaterno = "X"
         '-------------------------------------------------------------------------------
         ' P R I M E R A   C O N S O N A N T E   I N T E R N A   D E L   A P E L L I D O   M A T E R N O
         '-------------------------------------------------------------------------------
         For WNumCuentaVocal = 1 To Ap_Materno.Length - 1
-            wdigito = Ap_Materno(WNumCuentaVocal)
-            WNumInt = wdigito.ToString
-            If WNumInt = "A" Or WNumInt = "E" Or WNumInt = "I" Or _
-                WNumInt = "O" Or WNumInt = "U" Then
+            WLetra = Ap_Materno(WNumCuentaVocal)
+            If WLetra = "A" Or WLetra = "E" Or WLetra = "I" Or _
+                WLetra = "O" Or WLetra = "U" Then
             Else
                 WPivoteMat = WNumCuentaVocal
                 Exit For
             End If
         Next
-        WSMV3 = Ap_Materno(WPivoteMat)
-        If WPivoteMat = 0 Then WSMV3 = "X"
+        WConsonanteMaterno = Ap_Materno(WPivoteMat)
+        If WPivoteMat = 0 Then WConsonanteMaterno = "X"
 
         '-----------------------------------------------------------------------------
-        '      S E G U N D A   C O N S O N A N T E   D E L   N O M B R E
+        '      P R I M E R A   C O N S O N A N T E   I N T E R N A   D E L   N O M B R E
         '-----------------------------------------------------------------------------
 
         For WNumCuentaVocal = 1 To NOMBRE.Length - 1
-            wdigito = NOMBRE(WNumCuentaVocal)
-            WNumInt = wdigito.ToString
-            If WNumInt = "A" Or WNumInt = "E" Or WNumInt = "I" Or _
-                WNumInt = "O" Or WNumInt = "U" Then
+            WLetra = NOMBRE(WNumCuentaVocal)
+            If WLetra = "A" Or WLetra = "E" Or WLetra = "I" Or _
+                WLetra = "O" Or WLetra = "U" Then
             Else
                 WPivoteNom = WNumCuentaVocal
                 Exit For
             End If
         Next
-        WSMV4 = NOMBRE(WPivoteNom)
-        If WPivoteNom = 0 Then WSMV4 = "X"
+        WConsonanteNombre = NOMBRE(WPivoteNom)
+        If WPivoteNom = 0 Then WConsonanteNombre = "X"
         ' The prefix is tested before the date is appended; on a filter hit the second letter
         ' becomes X, so PEDO becomes PXDO.
-        Dim temp As String = WSMV + WSMV1 + WTerceraVocal + WCuartaVocal
-        Dim a As Integer = InStr(Filtros, temp)
-        If a <> 0 Then
-            WSMV1 = "X"
+        If InStr(Filtros, WInicialPaterno + WVocalPaterno + WInicialMaterno + WInicialNombre) <> 0 Then
+            WVocalPaterno = "X"
         End If
-        CURPGenerada = WSMV + WSMV1 + WTerceraVocal + WCuartaVocal + fecha.ToString("yyMMdd") + sexo + naci + WSMV2 + WSMV3 + WSMV4
+        CURPGenerada = WInicialPaterno + WVocalPaterno + WInicialMaterno + WInicialNombre + fecha.ToString("yyMMdd") + sexo + naci + WConsonantePaterno + WConsonanteMaterno + WConsonanteNombre
         ' The 17th character marks the century: 0 before 2000, A from 2000 on.
         If Year(fecha) < 2000 Then
             CURPGenerada = CURPGenerada + "0"
@@ -234,7 +221,7 @@ Public Class Form1
         End If
         ' The check digit is computed over the first 17 characters before the Ñ replacement below;
         ' Ñ (24) and X (34) are 10 apart in its table, so the digit is the same either way.
-        CURPGenerada = CURPGenerada & Me.curp(CURPGenerada)
+        CURPGenerada = CURPGenerada & Me.DigitoVerificador(CURPGenerada)
         CURPGenerada = Replace(CURPGenerada, "Ñ", "X")
         Return CURPGenerada
     End Function
@@ -244,22 +231,22 @@ Public Class Form1
     ''' A=10, N=23, Ñ=24, O=25, Z=36. The result is 10 minus the sum mod 10, with 10 mapped to 0.
     ''' For example, a sum of 143 gives 7, and a sum of 140 gives 0.
     ''' </summary>
-    Private Function curp(ByVal ccurp As String)
-        Dim CadenaUr As String
-        Dim ValorUrl As String
-        Dim Leyenda As Integer
-        Dim Num_As_S As Integer
-        Dim ValorUr As Integer
-        CadenaUr = "0123456789ABCDEFGHIJKLMNÑOPQRSTUVWXYZ"
-        Leyenda = 19
-        Num_As_S = 0
-        For ValorUr = 1 To Len(ccurp)
-            ValorUrl = Mid(ccurp, ValorUr, 1)
-            Dim a As Integer = CadenaUr.LastIndexOf(ValorUrl)
-            Leyenda = Leyenda - 1
-            Num_As_S = Num_As_S + (a * Leyenda)
+    Private Function DigitoVerificador(ByVal ccurp As String)
+        Dim Caracteres As String
+        Dim Caracter As String
+        Dim Peso As Integer
+        Dim Suma As Integer
+        Dim Posicion As Integer
+        Caracteres = "0123456789ABCDEFGHIJKLMNÑOPQRSTUVWXYZ"
+        Peso = 19
+        Suma = 0
+        For Posicion = 1 To Len(ccurp)
+            Caracter = Mid(ccurp, Posicion, 1)
+            Dim Valor As Integer = Caracteres.LastIndexOf(Caracter)
+            Peso = Peso - 1
+            Suma = Suma + (Valor * Peso)
         Next
-        Dim dv As Integer = 10 - (Num_As_S Mod 10)
+        Dim dv As Integer = 10 - (Suma Mod 10)
         If dv = 10 Then
             dv = 0
         End If
