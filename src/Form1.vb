@@ -285,11 +285,11 @@ Public Class Form1
         actualiza_curp()
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txt_nacimiento.SelectedIndexChanged
+    Private Sub txt_nacimiento_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txt_nacimiento.SelectedIndexChanged
         actualiza_curp()
     End Sub
 
-    Private Sub ComboBox2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txt_sex.SelectedIndexChanged
+    Private Sub txt_sex_SelectedIndexChanged(sender As Object, e As EventArgs) Handles txt_sex.SelectedIndexChanged
         actualiza_curp()
     End Sub
 

@@ -10,8 +10,7 @@ Public Class Form2
     Public curp As String
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' curp must be set before the form loads, because it is read only here.
-        Dim which As String = "http://consultas.curp.gob.mx/CurpSP/curp2.do?strCurp=" + curp + "&strTipo=B"
-        wb.Navigate(which)
+        wb.Navigate("http://consultas.curp.gob.mx/CurpSP/curp2.do?strCurp=" + curp + "&strTipo=B")
     End Sub
     Private Sub resuelve()
         Dim counter As Integer = 0

@@ -93,10 +93,7 @@ Public Class frmFoto
         End If
     End Sub
     Private Sub OpenPreviewWindow()
-        Dim iHeight As Integer = picCapture.Height
-        Dim iWidth As Integer = picCapture.Width
-
-        hHwnd = capCreateCaptureWindowA(iDevice, WS_VISIBLE Or WS_CHILD, 0, 0, 640, CShort(480), picCapture.Handle.ToInt32, 0)
+        hHwnd = capCreateCaptureWindowA(iDevice, WS_VISIBLE Or WS_CHILD, 0, 0, 640, 480, picCapture.Handle.ToInt32, 0)
 
 
         ' A nonzero reply means the driver attached. Otherwise the capture window is destroyed so
@@ -135,9 +132,8 @@ Public Class frmFoto
         ' If no bitmap arrives, the preview stays open and nothing changes.
         If iData.GetDataPresent(GetType(System.Drawing.Bitmap)) Then
 
-            MyBitmap = New Bitmap(picCapture.Width, picCapture.Height)
             MyBitmap = CType(iData.GetData(GetType(System.Drawing.Bitmap)), Bitmap)
-            picCapture.Image = CType(MyBitmap, Image)
+            picCapture.Image = MyBitmap
 
             closepreviewWindow()
 
